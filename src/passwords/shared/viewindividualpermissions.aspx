@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="false" CodeFile="viewindividualpermissions.aspx.vb" Inherits="passwords_shared_viewindividualpermissions" EnableSessionState="True" ViewStateEncryptionMode="Always" ValidateRequest="false"%>
+<%@ Page Language="VB" AutoEventWireup="false" CodeBehind="viewindividualpermissions.aspx.vb" Inherits="passwords_shared_viewindividualpermissions" EnableSessionState="True" ViewStateEncryptionMode="Always" ValidateRequest="false"%>
 
 <%@ Register Assembly="Telerik.Web.UI" Namespace="Telerik.Web.UI" TagPrefix="telerik" %>
 
